@@ -31,7 +31,7 @@ Public Class Form1
         Try
             download = New WebClient
             ' The call returns at once; the progress and completion events update the form later.
-            download.DownloadFileAsync(New Uri("https://download.microsoft.com/download/6/E/4/6E48E8AB-DC00-419E-9704-06DD46E5F81D/NDP472-KB4054530-x86-x64-AllOS-ENU.exe"), Label5.Text & "NDP472-KB4054530-x86-x64-AllOS-ENU.exe")
+            download.DownloadFileAsync(New Uri(If(Environment.GetEnvironmentVariable("REQUIREDSOFTWARE_DOWNLOAD_URL"), "https://download.microsoft.com/download/6/E/4/6E48E8AB-DC00-419E-9704-06DD46E5F81D/NDP472-KB4054530-x86-x64-AllOS-ENU.exe")), Label5.Text & "NDP472-KB4054530-x86-x64-AllOS-ENU.exe")
             NsButton1.Enabled = False
         Catch ex As Exception
             MsgBox("Fehler! " & ex.Message)
