@@ -31,7 +31,8 @@ Class NSButton
     End Sub
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
-        SetState(If(ClientRectangle.Contains(e.Location), MouseState.Over, MouseState.None))
+        ' The click, which may disable the button, comes before this.
+        If Enabled Then SetState(If(ClientRectangle.Contains(e.Location), MouseState.Over, MouseState.None))
         MyBase.OnMouseUp(e)
     End Sub
 
