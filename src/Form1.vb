@@ -79,7 +79,7 @@ Public Class Form1
             ' Timer1 fires after 3000 ms and ends the program once the installer has started.
             Timer1.Start()
         Catch ex As Exception
-
+            MsgBox("Fehler! " & ex.Message)
         End Try
 
 

@@ -114,8 +114,17 @@ Public Class Form1Tests
             Loop
             Assert.True(File.Exists(Installer & ".started"))
 
+            ' A missing installer is told in a message box, which the Closer timer closes.
             Form.Label5.Text = NewFolder()
-            Click(Form.NsButton3)
+            Dim Message As Form = Nothing
+            Using Closer As New Timer With {.Interval = 100, .Enabled = True}
+                AddHandler Closer.Tick, Sub()
+                                            Message = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(Open) Open IsNot Form)
+                                            If Message IsNot Nothing Then Message.Close()
+                                        End Sub
+                Click(Form.NsButton3)
+            End Using
+            Assert.NotNull(Message)
             Assert.False(Form.Timer1.Enabled)
         End Using
     End Sub
