@@ -10,9 +10,9 @@ Public Class Form1
             Dim UsersArr As Array
             ' Every folder under C:\Users is listed as a user; any failure leaves the list empty.
             UsersArr = My.Computer.FileSystem.GetDirectories("C:\Users").ToArray
-            For Each PathFile As Object In UsersArr ' TAKES THE FILE FROM ARR
-                Dim File As String = Path.GetFileName(CStr(PathFile))
-                NsComboBox1.Items.Add(File)  ' ADD TO LIST FIND
+            For Each UserFolder As Object In UsersArr ' TAKES THE FILE FROM ARR
+                Dim UserName As String = Path.GetFileName(CStr(UserFolder))
+                NsComboBox1.Items.Add(UserName)  ' ADD TO LIST FIND
             Next
         Catch ex As Exception
         End Try
