@@ -55,18 +55,18 @@ Public Class Form1
     Private Sub download_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles download.DownloadProgressChanged
         ' *****************************************************************************************
         Dim Total As Long = CLng(e.TotalBytesToReceive / 1024) ' Size KB.
-        ' For 80,000,000 bytes, Total is 78125 KB and tl is 76 MB, since CLng rounds.
-        Dim tl As Long = CLng(Total / 1024) ' MB megabyte
-        Dim DB As Long = CLng(e.BytesReceived / 1024) ' Received Data KB.
-        Dim db1 As Long = CLng(DB / 1024)
+        ' For 80,000,000 bytes, Total is 78125 KB and TotalMB is 76 MB, since CLng rounds.
+        Dim TotalMB As Long = CLng(Total / 1024) ' MB megabyte
+        Dim Received As Long = CLng(e.BytesReceived / 1024) ' Received Data KB.
+        Dim ReceivedMB As Long = CLng(Received / 1024)
         ' *****************************************************************************************
         If Total < 1 Then Total = 1
-        If DB < 1 Then DB = 1
+        If Received < 1 Then Received = 1
         ' Totals above 1024 KB are shown in MB.
         If Total > 1024 Then
-            Label1.Text = db1.ToString & " MB" & " von " & tl & " MB"
+            Label1.Text = ReceivedMB.ToString & " MB" & " von " & TotalMB & " MB"
         Else
-            Label1.Text = DB.ToString & " KB" & " von " & Total & " KB"
+            Label1.Text = Received.ToString & " KB" & " von " & Total & " KB"
         End If
         ' ****************************************************************************************
         NsProgressBar1.Value = e.ProgressPercentage
